@@ -1,0 +1,48 @@
+Imports System.Web.SessionState
+
+Public Class Global_asax
+    Inherits System.Web.HttpApplication
+
+    ''' <summary>
+    ''' All handlers in this class are empty, so lifecycle events do nothing beyond the ASP.NET
+    ''' defaults.
+    ''' </summary>
+    Sub Application_Start(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the application is started
+
+    End Sub
+
+    Sub Session_Start(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the session is started
+
+    End Sub
+
+    Sub Application_BeginRequest(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires at the beginning of each request
+
+    End Sub
+
+    Sub Application_AuthenticateRequest(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires upon attempting to authenticate the use
+
+    End Sub
+
+    ''' <summary>
+    ''' With no code here, unhandled errors go to the standard ASP.NET error handling.
+    ''' </summary>
+    Sub Application_Error(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when an error occurs
+
+    End Sub
+
+    Sub Session_End(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the session ends
+
+    End Sub
+
+    Sub Application_End(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the application ends
+
+    End Sub
+
+End Class
