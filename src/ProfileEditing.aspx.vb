@@ -87,6 +87,8 @@ Public Class ProfileEditing
         command.Parameters.AddWithValue("@f2", tb_LastName.Text)
         If userImgName IsNot Nothing Then
             command.Parameters.AddWithValue("@f3", "pictures/" & userImgName)
+        Else
+            command.Parameters.AddWithValue("@f3", imgprofilepicture.ImageUrl)
         End If
         command.Parameters.AddWithValue("@f4", tb_Gender.Text)
         command.Parameters.AddWithValue("@f5", tb_Address.Text)
