@@ -7,7 +7,7 @@ root=$(cd "$(dirname "$0")" && pwd)
 PORT=${PORT:-8080}
 SITE=${SITE:-$root/src}
 [ -n "$NOBUILD" ] || dotnet build "$root/src" -nologo -v q
-[ -f "$SITE/App_Data/restaurants.db" ] || sqlite3 "$SITE/App_Data/restaurants.db" < "$SITE/App_Data/schema.sql" > /dev/null
+[ -f "$SITE/App_Data/restaurants.db" ] || sqlite3 "$SITE/App_Data/restaurants.db" < "$SITE/App_Data/schema.sql"
 run=$(mktemp -d)
 sed -e "s|@PORT@|$PORT|; s|@SITE@|$SITE|; s|@RUN@|$run|" "$root/nginx.conf" > "$run/nginx.conf"
 export PATH="$root/stubs:$PATH"

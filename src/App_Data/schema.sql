@@ -1,6 +1,4 @@
 -- The site's tables with a small seed; start.sh creates App_Data/restaurants.db from this file when it is missing.
-PRAGMA journal_mode = WAL;
-
 CREATE TABLE Restaurants (ID INTEGER PRIMARY KEY AUTOINCREMENT, RestaurantName TEXT, Address TEXT, Telephone TEXT, Rating INTEGER, Description TEXT);
 CREATE TABLE Tags (ID INTEGER PRIMARY KEY AUTOINCREMENT, TagName TEXT COLLATE NOCASE);
 CREATE TABLE RestaurantTags (ID INTEGER PRIMARY KEY AUTOINCREMENT, Restaurant_fkid INTEGER, Tag_fkID INTEGER);
