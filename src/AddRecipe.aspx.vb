@@ -13,8 +13,10 @@ Public Class AddRecipe
     End Sub
 
     Protected Sub btn_Submit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Submit.Click
+        If Not IsValid Then Exit Sub
         Dim s_PictureName As String = Guid.NewGuid.ToString() & getSuffix(fup_recipe.FileName)
-        If fup_recipe.HasFile Then
+        ' Only a picture's extension is saved under pictures/, where the site serves the file.
+        If fup_recipe.HasFile AndAlso Array.IndexOf({".jpg", ".jpeg", ".png", ".gif"}, CStr(getSuffix(fup_recipe.FileName)).ToLowerInvariant()) >= 0 Then
             fup_recipe.SaveAs(Server.MapPath("pictures") & "/" & s_PictureName)
         End If
 

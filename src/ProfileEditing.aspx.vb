@@ -55,10 +55,18 @@ Public Class ProfileEditing
                 ddl_Month.SelectedValue = Nsearch.Month
                 ddl_Day.SelectedValue = Nsearch.Day
             End If
+            dr.Close()
+            conn.Close()
         End If
     End Sub
 
     Protected Sub btn_Submit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Submit.Click
+        ' Some day, month and year combinations do not exist, such as 31 February. Those are refused
+        ' before anything is saved, and the date's validator shows its message.
+        If ddl_Day.SelectedValue > DateTime.DaysInMonth(ddl_Year.SelectedValue, ddl_Month.SelectedValue) Then
+            RequiredFieldValidator8.IsValid = False
+            Exit Sub
+        End If
         Dim userImgName As String = Nothing
         If (fup_portrait.HasFile) Then
             Dim imgSuffix As String = getImageSuffix(fup_portrait)
@@ -72,8 +80,7 @@ Public Class ProfileEditing
                 fup_portrait.SaveAs(System.IO.Path.Combine(Server.MapPath("pictures"), userImgName))
             End If
         End If
-        ' Some day, month and year combinations do not exist, such as 31 February. For those, the
-        ' DateTime constructor throws ArgumentOutOfRangeException.
+        ' Days that the month lacks were refused above, so the DateTime constructor does not throw.
         Dim DateOfBirth As New DateTime(ddl_Year.SelectedValue, ddl_Month.SelectedValue, ddl_Day.SelectedValue)
         Dim sqlStatement As String = "UPDATE UserProfile SET FirstName=@f1, LastName=@f2, Portrait=@f3, gender=@f4, Address=@f5, Telephone=@f6, Email=@f7, DateOfBirth=@f8  WHERE DinerId=@f9"
 

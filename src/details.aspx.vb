@@ -59,6 +59,7 @@ Public Class Details
                 dbCmd.ExecuteNonQuery()
             End If
         Next
+        cn.Close()
 
     End Sub
 
@@ -85,6 +86,7 @@ Public Class Details
         reader.Read()
 
         Dim retval As Object = reader(0)
+        reader.Close()
 
         'we have the ID so now we update the restaurant to say that is one of its tags
         strSQL = "INSERT INTO RestaurantTags (Restaurant_fkid, Tag_fkID) VALUES (@f1,@f2)"
@@ -94,6 +96,7 @@ Public Class Details
         dbCmd2.Parameters.AddWithValue("@f1", Request.QueryString("ID"))
         dbCmd2.Parameters.AddWithValue("@f2", retval)
         dbCmd2.ExecuteNonQuery()
+        cn.Close()
 
         'finished
 

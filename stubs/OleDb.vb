@@ -227,6 +227,11 @@ Namespace Global.System.Data.OleDb
                 Return Item(m_Names.FindIndex(Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase)))
             End Get
         End Property
+
+        ' The rows were read whole when the command ran, so closing only lets them go.
+        Public Sub Close()
+            m_Rows.Clear()
+        End Sub
     End Class
 
     Public Class OleDbException

@@ -69,4 +69,19 @@ Public Class ProfileTests
         Assert.Equal("pictures/portrait.png", Portrait(site))
         Assert.Equal(before, Browser.Pictures())
     End Sub
+
+    <Fact>
+    Public Sub ADayThatTheMonthLacksIsRefusedAndNothingIsSaved()
+        Dim site As New Browser
+        site.SignIn("anna")
+        Dim before As String() = Browser.Pictures()
+        Dim values As Dictionary(Of String, String) = Profile("Annie", "annie@example.com")
+        values("ddl_Day") = "31"
+        site.Post(values, "fup_portrait", "me.png", Png)
+        Assert.Equal(Net.HttpStatusCode.OK, site.Status)
+        Assert.Contains("Please choose a date of birth that exists.", site.Page)
+        Assert.Equal(before, Browser.Pictures())
+        site.Open("ProfileEditing.aspx")
+        Assert.DoesNotContain("value=""Annie""", site.Page)
+    End Sub
 End Class
