@@ -8,7 +8,7 @@ Public Class AddRecipe
 
     End Sub
 
-    Protected Sub tb_RestaurantAddress_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_CookTime.TextChanged
+    Protected Sub tb_CookTime_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_CookTime.TextChanged
 
     End Sub
 
@@ -45,9 +45,9 @@ Public Class AddRecipe
     End Sub
     Public Function getSuffix(ByVal fn As String)
         Dim str() As String
-        Dim i As String
+        Dim suffix As String
         str = fn.Split(".")
-        i = str(str.Length - 1)
-        getSuffix = "." & i
+        suffix = str(str.Length - 1)
+        getSuffix = "." & suffix
     End Function
 End Class

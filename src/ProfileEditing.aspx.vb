@@ -48,12 +48,12 @@ Public Class ProfileEditing
                 Me.imgprofilepicture.ImageUrl = dr("Portrait")
             End If
             If IsDBNull(dr("DateOfBirth")) = False Then
-                Dim Nsearch As Date = dr("DateOfBirth")
+                Dim dateOfBirth As Date = dr("DateOfBirth")
                 ' Setting SelectedValue to a value that is not in the list throws. The year, month
                 ' and day lists must cover every stored date.
-                ddl_Year.SelectedValue = Nsearch.Year
-                ddl_Month.SelectedValue = Nsearch.Month
-                ddl_Day.SelectedValue = Nsearch.Day
+                ddl_Year.SelectedValue = dateOfBirth.Year
+                ddl_Month.SelectedValue = dateOfBirth.Month
+                ddl_Day.SelectedValue = dateOfBirth.Day
             End If
             dr.Close()
             conn.Close()
