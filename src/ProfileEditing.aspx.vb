@@ -71,10 +71,9 @@ Public Class ProfileEditing
         If (fup_portrait.HasFile) Then
             Dim imgSuffix As String = getImageSuffix(fup_portrait)
             If imgSuffix IsNot Nothing Then
-                Dim newUniqueUserImgName As System.Guid = System.Guid.NewGuid()
                 ' A new GUID name stops uploads from overwriting each other and keeps the client's
                 ' file name out of the saved path.
-                userImgName = newUniqueUserImgName.ToString() & imgSuffix
+                userImgName = System.Guid.NewGuid().ToString() & imgSuffix
                 ' MapPath resolves "pictures" relative to this page's folder, which matches the
                 ' "pictures/" prefix stored below.
                 fup_portrait.SaveAs(System.IO.Path.Combine(Server.MapPath("pictures"), userImgName))

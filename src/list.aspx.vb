@@ -7,8 +7,8 @@ Public Class list
 
         ' A missing TagName gives Nothing, which VB treats as equal to "", so both cases show the
         ' unfiltered list.
-        If Request.Params("TagName") = ("") Then
-            GridView1.DataSourceID = "sqlDataSource1"
+        If Request.Params("TagName") = "" Then
+            GridView1.DataSourceID = "SqlDataSource1"
         Else
             GridView1.DataSourceID = "SqlDataSource3"
         End If
